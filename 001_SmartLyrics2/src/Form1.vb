@@ -69,6 +69,7 @@ Public Class Form1
 
             prevArtist = CType(regKey.GetValue("artist", ""), String)
             prevTitle = CType(regKey.GetValue("title", ""), String)
+            regKey.Close()
 
         Catch ex As Exception
 
@@ -89,6 +90,7 @@ Public Class Form1
 
             prevArtist = CType(regKey.GetValue("artist", ""), String)
             prevTitle = CType(regKey.GetValue("title", ""), String)
+            regKey.Close()
 
         Catch ex As Exception
 
@@ -108,6 +110,7 @@ Public Class Form1
             ' WM/AlbumArtist.
             prevArtist = CType(regKey.GetValue("WM/AlbumArtist", ""), String)
             prevTitle = CType(regKey.GetValue("Title", ""), String)
+            regKey.Close()
 
         Catch ex As Exception
 

@@ -243,6 +243,7 @@ Public Class Form1
             regKey = Registry.LocalMachine.OpenSubKey("Software\HTC\AudioManager_Eng\information", True)
             prevArtist = regKey.GetValue("artist", "")
             prevTitle = regKey.GetValue("title", "")
+            regKey.Close()
         Catch ex As Exception
             prevArtist = ""
             prevTitle = ""
@@ -256,6 +257,7 @@ Public Class Form1
             regKey = Registry.LocalMachine.OpenSubKey("Software\HTC\Audiomanager\information", True)
             prevArtist = regKey.GetValue("artist", "")
             prevTitle = regKey.GetValue("title", "")
+            regKey.Close()
         Catch ex As Exception
             prevArtist = ""
             prevTitle = ""
@@ -269,6 +271,7 @@ Public Class Form1
             ' The artist is taken from the album artist value.
             prevArtist = regKey.GetValue("WM/AlbumArtist", "")
             prevTitle = regKey.GetValue("Title", "")
+            regKey.Close()
         Catch ex As Exception
             prevArtist = ""
             prevTitle = ""
