@@ -3,21 +3,7 @@ Imports Form1 = SmartLyrics2.Form1
 ' 001: the older program, which hands the lyrics address to its WebBrowser (Mono's has no engine
 ' here and never shows, so these tests look at the other controls).
 Public Class SmartLyrics2Tests
-    Implements IDisposable
-
-    Public Sub New()
-        RemoveRegistryKeys()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        RemoveRegistryKeys()
-    End Sub
-
-    Private Shared Function Started() As Form1
-        Dim form As New Form1()
-        form.Show()
-        Return form
-    End Function
+    Inherits ProgramTests(Of Form1)
 
     ' The menu item of each player code, in code order.
     Private Shared Function ModeItem(ByVal form As Form1, ByVal code As String) As MenuItem

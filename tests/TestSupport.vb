@@ -92,3 +92,22 @@ Public Module TestSupport
         Process.Start(start).WaitForExit()
     End Sub
 End Module
+
+' Each test of a program starts and ends without the registry keys, and opens the program's form.
+Public MustInherit Class ProgramTests(Of TForm As {Form, New})
+    Implements IDisposable
+
+    Public Sub New()
+        RemoveRegistryKeys()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveRegistryKeys()
+    End Sub
+
+    Protected Shared Function Started() As TForm
+        Dim form As New TForm()
+        form.Show()
+        Return form
+    End Function
+End Class
