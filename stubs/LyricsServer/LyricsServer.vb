@@ -39,8 +39,8 @@ Public Module LyricsServer
         Dim song As String = request.QueryString("artist") & " - " & request.QueryString("title")
         Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "songs")
 
-        For Each file As String In Directory.GetFiles(folder, "*.txt")
-            Dim name As String = Path.GetFileNameWithoutExtension(file)
+        For Each songFile As String In Directory.GetFiles(folder, "*.txt")
+            Dim name As String = Path.GetFileNameWithoutExtension(songFile)
             If String.Equals(name, song, StringComparison.OrdinalIgnoreCase) Then
                 Dim parts() As String = name.Split(New String() {" - "}, 2, StringSplitOptions.None)
                 Dim page As New StringBuilder()
@@ -48,7 +48,7 @@ Public Module LyricsServer
                 page.AppendLine("<div id=""title"">").AppendLine(Escape(parts(1))).AppendLine("</div>")
                 page.AppendLine("<div id=""artist"">").AppendLine(Escape(parts(0))).AppendLine("</div>")
                 page.AppendLine("<div id=""lyrics"">")
-                For Each line As String In System.IO.File.ReadAllLines(file)
+                For Each line As String In File.ReadAllLines(songFile)
                     page.AppendLine(Escape(line) & "<br />")
                 Next
                 page.AppendLine("</div>")
