@@ -99,6 +99,11 @@ Public Class SmartLyricsTests
                          "The ferry hums a ""maybe""" & vbCrLf & vbCrLf &
                          "Count the lamps & count the tide" & vbCrLf &
                          "Harbour lights on the far side" & vbCrLf, form.TextBox1.Text)
+            form.LS.PerformClick()
+            form.TextBoxTitle.Text = "Salt & Smoke"
+            form.ButtonSearch.PerformClick()
+            Assert.Equal("Salt & Smoke - Tin Lantern" & vbCrLf & vbCrLf &
+                         "Salt on the window, smoke in the hall" & vbCrLf, form.TextBox1.Text)
         End Using
     End Sub
 

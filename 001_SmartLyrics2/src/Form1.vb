@@ -126,7 +126,7 @@ Public Class Form1
         ' manual search also sets them.
         Artist = searchArtist
         Title = searchTitle
-        WebBrowser.Navigate(New Uri("http://www.lyricsplugin.com/wmplayer03/plugin/?artist=" & Artist & "&title=" & Title))
+        WebBrowser.Navigate(New Uri("http://www.lyricsplugin.com/wmplayer03/plugin/?artist=" & Uri.EscapeDataString(Artist) & "&title=" & Uri.EscapeDataString(Title)))
     End Sub
 
     Public Sub RegSetPlayer(ByVal player As String)

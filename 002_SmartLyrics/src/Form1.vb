@@ -31,10 +31,9 @@ Public Class Form1
     ''' </summary>
     Dim myCharArray(,) As String = New String(,) { _
                             {"""", "&quot;"}, _
-    {"&", "&amp;"}, _
     {"€", "&euro;"}, _
-    {"‹", "&lt;"}, _
-    {"›", "&gt;"}, _
+    {"<", "&lt;"}, _
+    {">", "&gt;"}, _
     {"œ", "&oelig;"}, _
     {"Ÿ", "&Yuml;"}, _
     {" ", "&nbsp;"}, _
@@ -42,7 +41,7 @@ Public Class Form1
     {"¢", "&cent;"}, _
     {"£", "&pound;"}, _
     {"¤", "&curren;"}, _
-    {"¥", "&yen"}, _
+    {"¥", "&yen;"}, _
     {"¦", "&brvbar;"}, _
     {"§", "&sect;"}, _
     {"¨", "&uml;"}, _
@@ -52,7 +51,7 @@ Public Class Form1
     {"¬", "&not;"}, _
     {ChrW(173), "&shy;"}, _
     {"®", "&reg;"}, _
-    {"¯", "&masr;"}, _
+    {"¯", "&macr;"}, _
     {"°", "&deg;"}, _
     {"±", "&plusmn;"}, _
     {"²", "&sup2;"}, _
@@ -75,7 +74,7 @@ Public Class Form1
     {"Ã", "&Atilde;"}, _
     {"Ä", "&Auml;"}, _
     {"Å", "&Aring;"}, _
-    {"Æ", "&Aelig;"}, _
+    {"Æ", "&AElig;"}, _
     {"Ç", "&Ccedil;"}, _
     {"È", "&Egrave;"}, _
     {"É", "&Eacute;"}, _
@@ -85,7 +84,7 @@ Public Class Form1
     {"Í", "&Iacute;"}, _
     {"Î", "&Icirc;"}, _
     {"Ï", "&Iuml;"}, _
-    {"Ð", "&eth;"}, _
+    {"Ð", "&ETH;"}, _
     {"Ñ", "&Ntilde;"}, _
     {"Ò", "&Ograve;"}, _
     {"Ó", "&Oacute;"}, _
@@ -99,7 +98,7 @@ Public Class Form1
     {"Û", "&Ucirc;"}, _
     {"Ü", "&Uuml;"}, _
     {"Ý", "&Yacute;"}, _
-    {"Þ", "&thorn;"}, _
+    {"Þ", "&THORN;"}, _
     {"ß", "&szlig;"}, _
     {"à", "&agrave;"}, _
     {"á", "&aacute;"}, _
@@ -132,7 +131,8 @@ Public Class Form1
     {"ü", "&uuml;"}, _
     {"ý", "&yacute;"}, _
     {"þ", "&thorn;"}, _
-    {"ÿ", "&yuml;"}}
+    {"ÿ", "&yuml;"}, _
+    {"&", "&amp;"}}
 
     Public Sub getlyrics()
 
@@ -298,7 +298,7 @@ Public Class Form1
         ' this pair.
         Artist = searchArtist
         Title = searchTitle
-        myUri = New Uri("http://www.lyricsplugin.com/wmplayer03/plugin/?artist=" & Artist & "&title=" & Title)
+        myUri = New Uri("http://www.lyricsplugin.com/wmplayer03/plugin/?artist=" & Uri.EscapeDataString(Artist) & "&title=" & Uri.EscapeDataString(Title))
         TextBox1.Text = "Retrieving Lyrics..."
 
         If myUri.Scheme = Uri.UriSchemeHttp Then
@@ -368,14 +368,13 @@ Public Class Form1
 
                 myHttpWResp.Close()
 
-                ' Rows are applied top to bottom, so decoding &amp; early can expose entities that
-                ' later rows then decode. Where an entity appears twice (&eth;, &thorn;), only the
-                ' first row ever matches.
+                ' Rows are applied top to bottom, and &amp; comes last and once, so an entity that
+                ' the page writes as text (&amp;lt;) is shown as written and not decoded again.
                 For i = 0 To myCharArray.GetLength(0) - 1
 
-                    While myStreamTxt.Contains(myCharArray(i, 1))
+                    If myStreamTxt.Contains(myCharArray(i, 1)) Then
                         myStreamTxt = myStreamTxt.Replace(myCharArray(i, 1), myCharArray(i, 0))
-                    End While
+                    End If
 
                 Next i
 
@@ -385,6 +384,7 @@ Public Class Form1
             Catch
                 ' Any failure in the request, the parsing or the decoding ends here. The Retry
                 ' button is shown only on this path.
+                If myHttpWResp IsNot Nothing Then myHttpWResp.Close()
                 TextBox1.Text = "Error while retrieving lyrics."
                 ButtonRetry.Visible = True
 
